@@ -28,13 +28,14 @@ Public Class HelpDeskInstaller
 
     Private Sub DisplayEULA()
         ' Display the EULA and cancel the install if it is declined
-        Dim eula As New EULAForm
+        Using eula As New EULAForm
 
-        If eula.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-            ' Throwing from Install makes the installer framework roll the installation back, so
-            ' nothing stays installed after a decline.
-            Throw New Exception("The End User License Agreement was declined")
-        End If
+            If eula.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+                ' Throwing from Install makes the installer framework roll the installation back, so
+                ' nothing stays installed after a decline.
+                Throw New Exception("The End User License Agreement was declined")
+            End If
+        End Using
 
     End Sub
 

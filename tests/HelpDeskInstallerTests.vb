@@ -9,6 +9,7 @@ Public Class HelpDeskInstallerTests
         {"HelpDeskSampleApp.Web/web.config", "<configuration />"}}
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly installer As New HelpDeskCustomInstallerActions.HelpDeskInstaller
+    Private eula As Form
 
     Public Sub New()
         For Each item In files
@@ -27,7 +28,7 @@ Public Class HelpDeskInstallerTests
     Private Sub Answer(ByVal button As String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim eula As Form = Application.OpenForms("EULAForm")
+                                   eula = Application.OpenForms("EULAForm")
                                    If eula IsNot Nothing Then
                                        timer.Stop()
                                        CType(eula.Controls(button), Button).PerformClick()
@@ -41,6 +42,7 @@ Public Class HelpDeskInstallerTests
         Answer("btnAccept")
         installer.Install(New Hashtable)
 
+        Assert.True(eula.IsDisposed)
         For Each item In files
             Assert.Equal(item.Value.Replace("`", folder + "\HelpDeskSampleApp.Data\"), File.ReadAllText(Path.Combine(folder, item.Key)))
         Next
@@ -52,6 +54,7 @@ Public Class HelpDeskInstallerTests
         Dim declined As Exception = Assert.Throws(Of Exception)(Sub() installer.Install(New Hashtable))
 
         Assert.Equal("The End User License Agreement was declined", declined.Message)
+        Assert.True(eula.IsDisposed)
         For Each item In files
             Assert.Equal(item.Value, File.ReadAllText(Path.Combine(folder, item.Key)))
         Next
