@@ -114,8 +114,7 @@ Public Class HelpDeskInstaller
         Dim file As New System.IO.FileInfo(assemblyPath)
         ' DirectoryName has no trailing separator; adding one lets callers append relative paths,
         ' e.g. C:\App\x.dll gives C:\App\.
-        Dim folder As String = file.DirectoryName + "\"
-        Return folder
+        Return file.DirectoryName + "\"
 
     End Function
 
